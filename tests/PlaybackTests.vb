@@ -23,11 +23,21 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
-    Public Sub PlayLocksSpeedAndVolumeUntilStopAndRefusesAMissingFile()
-        Dim form = Playing()
+    Public Sub PlayAtTheChosenSpeedLocksSpeedAndVolumeUntilStopAndRefusesAMissingFile()
+        Dim form = LoadForm()
+        form.TextBox_SoundFileName.Text = Mp3
+        form.DomainUpDown_PlaySpeed.SelectedIndex = 0
+        Press(form.Cmd_Play)
+        WaitFor(Function() form.Label_Status.Text = "再生中")
         Assert.Equal(8, form.TrackBar_SoundPosition.Maximum)
         Assert.False(form.DomainUpDown_PlaySpeed.Enabled)
         Assert.False(form.HScrollBar_SoundValue.Enabled)
+
+        ' ×1.7: three seconds of the file pass in about 1.8 seconds.
+        WaitFor(Function() Seconds(form) = 1)
+        Dim started = DateTime.Now
+        WaitFor(Function() Seconds(form) = 4)
+        Assert.InRange(3 / (DateTime.Now - started).TotalSeconds, 1.3, 2.2)
 
         Press(form.Cmd_Stop)
         WaitFor(Function() form.Label_Status.Text = "停止")
