@@ -83,7 +83,6 @@ static int open_device(const char *path)
     d = calloc(1, sizeof *d);
     d->path = strdup(path);
     d->length = length;
-    d->since = now();
     d->speed = 1000;
     d->next = devices;
     devices = d;
@@ -108,8 +107,8 @@ static int status(struct device *d, const char *item, char *reply, int replyLeng
 
 int mciSendStringA(const char *command, char *reply, int replyLength, int callback)
 {
-    char verb[16], path[4096], rest[64], word[16];
-    const char *p, *q;
+    char verb[16], path[4096], word[16];
+    const char *p, *q, *rest;
     struct device **slot, *d;
     long n;
     (void)callback;
@@ -122,7 +121,7 @@ int mciSendStringA(const char *command, char *reply, int replyLength, int callba
         return MCIERR_MISSING_PARAMETER;
     memcpy(path, p + 1, q - p - 1);
     path[q - p - 1] = '\0';
-    snprintf(rest, sizeof rest, "%s", q + 1);
+    rest = q + 1;
 
     if (strcmp(verb, "open") == 0)
         return open_device(path);
