@@ -515,7 +515,9 @@ Public Class Form1
 
         strReturn = Space(20)
         strCommand = "status """ & FileName & """ mode"
-        mciSendString(strCommand, strReturn, Len(strReturn), 0)
+        ' A device that is not open (after Stop) fails the query and leaves the buffer unterminated;
+        ' it is then reported as stopped.
+        If mciSendString(strCommand, strReturn, Len(strReturn), 0) <> 0 Then strReturn = vbNullChar
         strReturn = Microsoft.VisualBasic.Left(strReturn, InStr(1, strReturn, vbNullChar) - 1)
         ' Uppercased so the timer can compare with PLAYING, PAUSED and STOPPED.
         GetSoundStatus = UCase(strReturn)

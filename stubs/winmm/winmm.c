@@ -3,7 +3,8 @@
  * open, close, play, pause, resume, seek ... to MS, set ... speed N, setaudio ... volume to N and
  * status ... length|position|mode. No sound is made, so the volume is only accepted: while a
  * device plays, its position advances with a monotonic clock at speed/1000 of real time and stops
- * at the end of the file. The length is that of the file itself, read with libmpg123. */
+ * at the end of the file. The length is that of the file itself, read with libmpg123. As with MCI's
+ * ANSI entry point, the reply buffer is written only when a command succeeds. */
 #include <mpg123.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -100,20 +101,16 @@ static int status(struct device *d, const char *item, char *reply, int replyLeng
         strcpy(text, d->mode == PLAYING ? "playing" : d->mode == PAUSED ? "paused" : "stopped");
     else
         return MCIERR_UNRECOGNIZED_COMMAND;
-    if (reply != NULL && replyLength > 0)
-        snprintf(reply, replyLength, "%s", text);
+    snprintf(reply, replyLength, "%s", text);
     return MCI_OK;
 }
 
-int mciSendStringA(const char *command, char *reply, int replyLength, int callback)
+static int send(const char *command, char *reply, int replyLength)
 {
     char verb[16], path[4096], word[16];
     const char *p, *q, *rest;
     struct device **slot, *d;
     long n;
-    (void)callback;
-    if (reply != NULL && replyLength > 0)
-        reply[0] = '\0';
     if (command == NULL || sscanf(command, "%15s", verb) != 1)
         return MCIERR_UNRECOGNIZED_COMMAND;
     if ((p = strchr(command, '"')) == NULL || (q = strchr(p + 1, '"')) == NULL
@@ -155,6 +152,16 @@ int mciSendStringA(const char *command, char *reply, int replyLength, int callba
         return MCIERR_UNRECOGNIZED_COMMAND;
     }
     return MCI_OK;
+}
+
+int mciSendStringA(const char *command, char *reply, int replyLength, int callback)
+{
+    char text[32] = "";
+    int error = send(command, text, sizeof text);
+    (void)callback;
+    if (error == MCI_OK && reply != NULL && replyLength > 0)
+        snprintf(reply, replyLength, "%s", text);
+    return error;
 }
 
 /* MCI's own form answers TRUE when the command succeeded. */
