@@ -222,7 +222,6 @@ Public Class Form1
     Private Sub Cmd_PlayTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_PlayTime.Click
 
 
-        PlayTimeFlag = True
         RepeatTime = 1
         '繰り返し回数のセット
         If Me.ComboBox_RepeatTime.Text <> "" Then
@@ -265,6 +264,7 @@ Public Class Form1
         End If
 
         '引数エラーではない場合
+        PlayTimeFlag = True
         If Me.Label_Status.Text <> "再生中" Then
             Cmd_Play.PerformClick()
         End If
