@@ -638,6 +638,7 @@ Public Class Form1
                 ' the multiline box.
                 TextBox_Note.Text = xmlCode.Replace(vbLf, vbCrLf)
             Catch exp As Exception
+                If fStream IsNot Nothing Then fStream.Close()
                 MessageBox.Show(exp.Message.ToString)
             End Try
 
