@@ -92,16 +92,14 @@ static int open_device(const char *path)
 
 static int status(struct device *d, const char *item, char *reply, int replyLength)
 {
-    char text[32];
     if (strcmp(item, "length") == 0)
-        snprintf(text, sizeof text, "%ld", d->length);
+        snprintf(reply, replyLength, "%ld", d->length);
     else if (strcmp(item, "position") == 0)
-        snprintf(text, sizeof text, "%ld", (long)d->base);
+        snprintf(reply, replyLength, "%ld", (long)d->base);
     else if (strcmp(item, "mode") == 0)
-        strcpy(text, d->mode == PLAYING ? "playing" : d->mode == PAUSED ? "paused" : "stopped");
+        snprintf(reply, replyLength, "%s", d->mode == PLAYING ? "playing" : d->mode == PAUSED ? "paused" : "stopped");
     else
         return MCIERR_UNRECOGNIZED_COMMAND;
-    snprintf(reply, replyLength, "%s", text);
     return MCI_OK;
 }
 
