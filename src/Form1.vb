@@ -354,8 +354,8 @@ Public Class Form1
         Dim TSpanTime As TimeSpan = New TimeSpan(0, 0, CInt(sp))
         Me.Label_Time.Text = TSpanTime.ToString
         '残り時間
-        Dim TSpanTraining As TimeSpan = New TimeSpan(0, 0, CInt(SoundLen - sp))
-        Me.Label_ResidualQuantity.Text = TSpanTraining.ToString
+        Dim TSpanRemaining As TimeSpan = New TimeSpan(0, 0, CInt(SoundLen - sp))
+        Me.Label_ResidualQuantity.Text = TSpanRemaining.ToString
         ' The trackbar holds whole seconds up to the rounded length, and a Value above Maximum
         ' raises an exception, so the last second is clamped.
         If sp >= Me.TrackBar_SoundPosition.Maximum Then
