@@ -404,7 +404,7 @@ Public Class Form1
     Private Sub PlaySound(ByRef FileName As String)
         Dim speedtmp As String
         Dim strCommand, strReturn As String
-        Dim LongCharacter As Integer
+        Dim SoundVolume As Integer
         ' MP3をオープン
         strCommand = "open """ & FileName & """"
         strReturn = ""
@@ -426,10 +426,10 @@ Public Class Form1
         End If
 
         'ボリューム設定
-        LongCharacter = CInt(Me.Label_SoundValue.Text) * 10
+        SoundVolume = CInt(Me.Label_SoundValue.Text) * 10
         ' Uses the field rather than the parameter; every caller passes SoundFileName, so both
         ' name the same device.
-        strReturn = "setaudio " & """" & SoundFileName & """" & " volume to " & LongCharacter
+        strReturn = "setaudio " & """" & SoundFileName & """" & " volume to " & SoundVolume
         strCommand = ""
         mciSendString(strReturn, strCommand, 0, 0)
 
