@@ -29,7 +29,7 @@ Public Class Form1
 
     ' 関数の宣言
     Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Integer, ByVal hwndCallback As Integer) As Integer
-    Private Declare Function mciExecute Lib "winmm.dll" (ByVal IpstrCommand As String) As Integer
+    Private Declare Function mciExecute Lib "winmm.dll" (ByVal lpstrCommand As String) As Integer
 
     Private Sub MenuItem_OpenTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_OpenTextFile.Click
         Try
