@@ -42,7 +42,7 @@ Partial Class Form1
         Me.Cmd_PlayForwarding = New System.Windows.Forms.Button()
         Me.Label_Time = New System.Windows.Forms.Label()
         Me.Cmd_EndPosition = New System.Windows.Forms.Button()
-        Me.Cmd_SatrtPosition = New System.Windows.Forms.Button()
+        Me.Cmd_StartPosition = New System.Windows.Forms.Button()
         Me.Label_Status = New System.Windows.Forms.Label()
         Me.TrackBar_SoundPosition = New System.Windows.Forms.TrackBar()
         Me.Label_ResidualQuantity = New System.Windows.Forms.Label()
@@ -118,7 +118,7 @@ Partial Class Form1
         Me.GroupBox_MP3.Controls.Add(Me.Cmd_PlayForwarding)
         Me.GroupBox_MP3.Controls.Add(Me.Label_Time)
         Me.GroupBox_MP3.Controls.Add(Me.Cmd_EndPosition)
-        Me.GroupBox_MP3.Controls.Add(Me.Cmd_SatrtPosition)
+        Me.GroupBox_MP3.Controls.Add(Me.Cmd_StartPosition)
         Me.GroupBox_MP3.Controls.Add(Me.Label_Status)
         Me.GroupBox_MP3.Controls.Add(Me.TrackBar_SoundPosition)
         Me.GroupBox_MP3.Controls.Add(Me.Label_ResidualQuantity)
@@ -253,14 +253,14 @@ Partial Class Form1
         Me.Cmd_EndPosition.Text = "終了位置"
         Me.Cmd_EndPosition.UseVisualStyleBackColor = True
         '
-        'Cmd_SatrtPosition
+        'Cmd_StartPosition
         '
-        Me.Cmd_SatrtPosition.Location = New System.Drawing.Point(22, 53)
-        Me.Cmd_SatrtPosition.Name = "Cmd_SatrtPosition"
-        Me.Cmd_SatrtPosition.Size = New System.Drawing.Size(70, 23)
-        Me.Cmd_SatrtPosition.TabIndex = 6
-        Me.Cmd_SatrtPosition.Text = "開始位置"
-        Me.Cmd_SatrtPosition.UseVisualStyleBackColor = True
+        Me.Cmd_StartPosition.Location = New System.Drawing.Point(22, 53)
+        Me.Cmd_StartPosition.Name = "Cmd_StartPosition"
+        Me.Cmd_StartPosition.Size = New System.Drawing.Size(70, 23)
+        Me.Cmd_StartPosition.TabIndex = 6
+        Me.Cmd_StartPosition.Text = "開始位置"
+        Me.Cmd_StartPosition.UseVisualStyleBackColor = True
         '
         'Label_Status
         '
@@ -530,7 +530,7 @@ Partial Class Form1
     Friend WithEvents TrackBar_SoundPosition As System.Windows.Forms.TrackBar
     Friend WithEvents Label_Status As System.Windows.Forms.Label
     Friend WithEvents Cmd_EndPosition As System.Windows.Forms.Button
-    Friend WithEvents Cmd_SatrtPosition As System.Windows.Forms.Button
+    Friend WithEvents Cmd_StartPosition As System.Windows.Forms.Button
     Friend WithEvents Label_Time As System.Windows.Forms.Label
     Friend WithEvents Cmd_PlayForwarding As System.Windows.Forms.Button
     Friend WithEvents Cmd_InsertElapsedTime As System.Windows.Forms.Button

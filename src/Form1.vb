@@ -132,7 +132,7 @@ Public Class Form1
             Me.Cmd_PlayForwarding.PerformClick()
             Return True
         ElseIf keyData = (Keys.Control Or Keys.Z) Then
-            Me.Cmd_SatrtPosition.PerformClick()
+            Me.Cmd_StartPosition.PerformClick()
             Return True
         End If
         ' Only exact matches are taken, so Ctrl+Shift+S still reaches the overwrite menu item.
@@ -544,7 +544,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Cmd_SatrtPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_SatrtPosition.Click
+    Private Sub Cmd_StartPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_StartPosition.Click
         Me.TextBox_StartPosition.Text = Me.Label_Position.Text
     End Sub
 

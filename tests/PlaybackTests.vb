@@ -146,7 +146,7 @@ Public Class PlaybackTests
         Press(form.Cmd_Pause)
         WaitFor(Function() form.Label_Status.Text = "一時停止")
 
-        Press(form.Cmd_SatrtPosition)
+        Press(form.Cmd_StartPosition)
         Press(form.Cmd_EndPosition)
         Assert.Equal({form.Label_Position.Text, form.Label_Position.Text}, {form.TextBox_StartPosition.Text, form.TextBox_EndPosition.Text})
 
