@@ -584,7 +584,7 @@ Public Class Form1
         License.Show()
     End Sub
 
-    Private Sub Cmd_SoundFileNamed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_SoundFileName.Click
+    Private Sub Cmd_SoundFileName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_SoundFileName.Click
         Try
             Dim fd As New OpenFileDialog()
             fd.FileName = ""
