@@ -27,8 +27,8 @@ Partial Class Form1
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
         Me.MenuItem_TextFile = New System.Windows.Forms.MenuItem()
         Me.MenuItem_OpenTextFile = New System.Windows.Forms.MenuItem()
-        Me.MenuItem_SaveAsTextFile = New System.Windows.Forms.MenuItem()
         Me.MenuItem_SaveTextFile = New System.Windows.Forms.MenuItem()
+        Me.MenuItem_SaveAsTextFile = New System.Windows.Forms.MenuItem()
         Me.MenuItem_License = New System.Windows.Forms.MenuItem()
         Me.MenuItem_Quit = New System.Windows.Forms.MenuItem()
         Me.GroupBox_MP3 = New System.Windows.Forms.GroupBox()
@@ -77,7 +77,7 @@ Partial Class Form1
         'MenuItem_TextFile
         '
         Me.MenuItem_TextFile.Index = 0
-        Me.MenuItem_TextFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem_OpenTextFile, Me.MenuItem_SaveAsTextFile, Me.MenuItem_SaveTextFile})
+        Me.MenuItem_TextFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem_OpenTextFile, Me.MenuItem_SaveTextFile, Me.MenuItem_SaveAsTextFile})
         Me.MenuItem_TextFile.Text = "テキストファイル"
         '
         'MenuItem_OpenTextFile
@@ -85,16 +85,16 @@ Partial Class Form1
         Me.MenuItem_OpenTextFile.Index = 0
         Me.MenuItem_OpenTextFile.Text = "開く"
         '
-        'MenuItem_SaveAsTextFile
-        '
-        Me.MenuItem_SaveAsTextFile.Index = 1
-        Me.MenuItem_SaveAsTextFile.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftS
-        Me.MenuItem_SaveAsTextFile.Text = "上書き保存"
-        '
         'MenuItem_SaveTextFile
         '
-        Me.MenuItem_SaveTextFile.Index = 2
-        Me.MenuItem_SaveTextFile.Text = "名前を付けて保存"
+        Me.MenuItem_SaveTextFile.Index = 1
+        Me.MenuItem_SaveTextFile.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftS
+        Me.MenuItem_SaveTextFile.Text = "上書き保存"
+        '
+        'MenuItem_SaveAsTextFile
+        '
+        Me.MenuItem_SaveAsTextFile.Index = 2
+        Me.MenuItem_SaveAsTextFile.Text = "名前を付けて保存"
         '
         'MenuItem_License
         '
@@ -509,7 +509,7 @@ Partial Class Form1
     Friend WithEvents Label_SoundFileName As System.Windows.Forms.Label
     Friend WithEvents MyTimer As System.Windows.Forms.Timer
     Friend WithEvents MenuItem_OpenTextFile As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem_SaveTextFile As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_SaveAsTextFile As System.Windows.Forms.MenuItem
     Friend WithEvents Cmd_PlayRewind As System.Windows.Forms.Button
     Friend WithEvents Cmd_Stop As System.Windows.Forms.Button
     Friend WithEvents Cmd_Resume As System.Windows.Forms.Button
@@ -524,7 +524,7 @@ Partial Class Form1
     Friend WithEvents TextBox_Note As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_EndPosition As System.Windows.Forms.TextBox
     Friend WithEvents TextBox_StartPosition As System.Windows.Forms.TextBox
-    Friend WithEvents MenuItem_SaveAsTextFile As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem_SaveTextFile As System.Windows.Forms.MenuItem
     Friend WithEvents Label_Position As System.Windows.Forms.Label
     Friend WithEvents Label_ResidualQuantity As System.Windows.Forms.Label
     Friend WithEvents TrackBar_SoundPosition As System.Windows.Forms.TrackBar

@@ -57,7 +57,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub MenuItem_SaveAsTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_SaveAsTextFile.Click
+    Private Sub MenuItem_SaveTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_SaveTextFile.Click
         Try
 
             ' Only a file opened or saved earlier in this session is overwritten, and its whole
@@ -75,7 +75,7 @@ Public Class Form1
             MessageBox.Show(exp.Message.ToString)
         End Try
     End Sub
-    Private Sub MenuItem_SaveTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_SaveTextFile.Click
+    Private Sub MenuItem_SaveAsTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem_SaveAsTextFile.Click
         Try
             Dim fd As New SaveFileDialog()
             fd.FileName = ""

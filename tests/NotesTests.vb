@@ -11,11 +11,11 @@ Public Class NotesTests
         Assert.Equal("聞き取り" & vbCrLf & "メモ", form.TextBox_Note.Text)
 
         form.TextBox_Note.Text = "書き直し"
-        form.MenuItem_SaveAsTextFile.PerformClick()
+        form.MenuItem_SaveTextFile.PerformClick()
         Assert.Equal("書き直し", File.ReadAllText(notes, Encoding.UTF8))
 
         Dim copy = Path.Combine(Folder, "copy.txt")
-        Answer(Sub() form.MenuItem_SaveTextFile.PerformClick(), copy)
+        Answer(Sub() form.MenuItem_SaveAsTextFile.PerformClick(), copy)
         Assert.Equal("書き直し", File.ReadAllText(copy, Encoding.UTF8))
     End Sub
 
@@ -24,7 +24,7 @@ Public Class NotesTests
         Dim form = LoadForm()
         form.TextBox_Note.Text = "メモ"
 
-        Dim messages = Answer(Sub() form.MenuItem_SaveAsTextFile.PerformClick())
+        Dim messages = Answer(Sub() form.MenuItem_SaveTextFile.PerformClick())
 
         Assert.Contains("上書き保存出来ません", Assert.Single(messages))
         Assert.Empty(Directory.GetFiles(Folder, "*.txt"))
